@@ -25,7 +25,7 @@ Namespace AuthenService
         
         Public Sub New()
             MyBase.New
-            Me.Url = My.MySettings.Default.WebServiceSource_DemoWebService_DORTEVIKService
+            Me.Url = My.MySettings.Default.WebServiceSource_DemoWebService_MOIService
             If (Me.IsLocalFileSystemWebService(Me.Url) = true) Then
                 Me.UseDefaultCredentials = true
                 ' This line must come after the one above. The shadowed UseDefaultCredentials

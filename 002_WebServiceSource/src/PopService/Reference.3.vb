@@ -17,6 +17,12 @@ Namespace PopService
         Inherits System.ComponentModel.AsyncCompletedEventArgs
         
         ''' <summary>
+        ''' Element 0 of results carries the PopDataOut. The array is kept as passed and is not
+        ''' copied.
+        ''' </summary>
+        Private results() As Object
+        
+        ''' <summary>
         ''' Friend, so only code in this assembly can build these args. Exception and cancelled
         ''' describe how the call ended.
         ''' </summary>
@@ -51,6 +57,11 @@ Namespace PopService
     Partial Public Class GetAPOPInfoByPIDCompletedEventArgs
         Inherits System.ComponentModel.AsyncCompletedEventArgs
         
+        ''' <summary>
+        ''' Element 0 of results carries the APopDataOut.
+        ''' </summary>
+        Private results() As Object
+        
         Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
             MyBase.New(exception, cancelled, userState)
             Me.results = results
@@ -76,6 +87,8 @@ Namespace PopService
     Partial Public Class GetReLocationCompletedEventArgs
         Inherits System.ComponentModel.AsyncCompletedEventArgs
         
+        Private results() As Object
+        
         Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
             MyBase.New(exception, cancelled, userState)
             Me.results = results
@@ -100,6 +113,8 @@ Namespace PopService
      System.ComponentModel.DesignerCategoryAttribute("code")>  _
     Partial Public Class GetChangePOPCompletedEventArgs
         Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
         
         Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
             MyBase.New(exception, cancelled, userState)

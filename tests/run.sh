@@ -1,0 +1,22 @@
+#!/usr/bin/env bash
+# Builds both programs, the stand-ins and the tests, then runs every test under Mono.
+set -euo pipefail
+cd "$(dirname "$0")/.."
+mkdir -p build
+gcc -shared -fPIC -O2 -o build/libscapi_ope.so stubs/scapi_ope/scapi_ope.c
+dotnet build tests/WebServiceSource.Tests -c Release -nologo -v q
+runner=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472)/xunit.console.exe
+export LD_LIBRARY_PATH="$PWD/build${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}" MONO_IOMAP=all
+status=0
+for dll in tests/WebServiceSource.Tests/bin/Release/net48/WebServiceSource.Tests.dll; do
+  xvfb-run -a mono "$runner" "$dll" -noshadow -xml "build/$(basename "$dll" .dll).xml" || status=1
+done
+python3 - build/*.Tests.xml <<'PY'
+import sys, xml.etree.ElementTree as ET
+p = f = 0
+for x in sys.argv[1:]:
+    for a in ET.parse(x).getroot().iter("assembly"):
+        p += int(a.get("passed", 0)); f += int(a.get("failed", 0)) + int(a.get("errors", 0))
+print(f"{p} passed, {f} failed")
+PY
+exit $status
