@@ -5,6 +5,7 @@ cd "$(dirname "$0")/.."
 mkdir -p build
 gcc -shared -fPIC -O2 -o build/libscapi_ope.so stubs/scapi_ope/scapi_ope.c
 dotnet build tests/WebServiceSource.Tests -c Release -nologo -v q
+bash stubs/webservice-config.sh http://127.0.0.1:8732 > tests/WebServiceSource.Tests/bin/Release/net48/WebServiceSource.exe.config
 runner=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472)/xunit.console.exe
 export LD_LIBRARY_PATH="$PWD/build${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}" MONO_IOMAP=all
 status=0

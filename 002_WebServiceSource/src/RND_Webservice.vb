@@ -461,6 +461,7 @@ Public Module RND_Webservice
         If bVerify = False Then
             result = "  No Authen Data"
             OutPutLine2(result)
+            rc = -1
             Exit Sub
         Else
             result = "  Authen User Connection"
