@@ -13,6 +13,16 @@ Public Module TestCard
 
     Public Messages As New List(Of String)
 
+    Sub New()
+        ' Mono's settings provider does not read the exe's config under the xunit host: apply
+        ' the applicationSettings of WebServiceSource.exe.config that tests/run.sh wrote.
+        Dim map As New Configuration.ExeConfigurationFileMap With {.ExeConfigFilename = GetType(Global.WebServiceSource.FrmSMC).Assembly.Location & ".config"}
+        Dim config = Configuration.ConfigurationManager.OpenMappedExeConfiguration(map, Configuration.ConfigurationUserLevel.None)
+        For Each setting As Configuration.SettingElement In CType(config.GetSection("applicationSettings/WebServiceSource.My.MySettings"), Configuration.ClientSettingsSection).Settings
+            Global.WebServiceSource.My.MySettings.Default(setting.Name) = setting.Value.ValueXml.InnerText
+        Next
+    End Sub
+
     ''' <summary>Writes the card with the given keys changed; a value of Nothing leaves the key out.</summary>
     Public Sub UseCard(ParamArray changes() As String)
         Dim values As New Dictionary(Of String, String)(Card)

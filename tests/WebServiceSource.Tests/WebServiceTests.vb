@@ -21,13 +21,6 @@ Public Class WebServiceTests
 
     Public Sub New()
         If server Is Nothing Then
-            ' Mono's settings provider does not read the exe's config under the xunit host: apply
-            ' the applicationSettings of WebServiceSource.exe.config that tests/run.sh wrote.
-            Dim map As New Configuration.ExeConfigurationFileMap With {.ExeConfigFilename = GetType(FrmSMC).Assembly.Location & ".config"}
-            Dim config = Configuration.ConfigurationManager.OpenMappedExeConfiguration(map, Configuration.ConfigurationUserLevel.None)
-            For Each setting As Configuration.SettingElement In CType(config.GetSection("applicationSettings/WebServiceSource.My.MySettings"), Configuration.ClientSettingsSection).Settings
-                Global.WebServiceSource.My.MySettings.Default(setting.Name) = setting.Value.ValueXml.InnerText
-            Next
             Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "wss-dopa.xml")
             File.WriteAllText(path, Data)
             server = DopaStandIn.DopaServer.Start(path, 8732)

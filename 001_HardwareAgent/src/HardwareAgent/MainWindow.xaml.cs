@@ -90,8 +90,8 @@ namespace HardwareAgent
             virtualDirectory.AddFile(new HelloWorldFile("version", virtualDirectory));
             virtualDirectory.AddFile(new IDCardFile("id-card", virtualDirectory));
             virtualDirectory.AddFile(new PopInfoFileLinkage("pop-info", virtualDirectory));
-            virtualDirectory.AddFile(new PopInfoFile2("pop-info2", virtualDirectory));
-            virtualDirectory.AddFile(new PopInfoFileWebService("pop-info-webservice", virtualDirectory));
+            virtualDirectory.AddFile(new PopInfoFile("pop-info2", virtualDirectory));
+            virtualDirectory.AddFile(new PopInfoFile("pop-info-webservice", virtualDirectory));
             _server.Root = virtualDirectory;
             // Local pages must call this fixed port.
             _server.Port = 8787;

@@ -1,10 +1,7 @@
 using System.Collections.Generic;
 using System.Linq;
 using System.Timers;
-using DidatecPcSc;
 using System;
-using PCSC;
-using PCSC.Monitoring;
 
 
 namespace HardwareAgent.IDCard.Tools
