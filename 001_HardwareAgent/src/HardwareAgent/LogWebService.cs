@@ -14,7 +14,7 @@ namespace HardwareAgent
     public class LogWebService
     {
 
-        private const string URL = "http://203.0.113.10:8080/registry-api/api/1/";
+        private static readonly string URL = Properties.Settings.Default.RegistryApiUrl;
         private const string urlParameters = "";
 
         /// <summary>
@@ -29,7 +29,7 @@ namespace HardwareAgent
 
                 // The full endpoint is the base address, so the empty relative path requests
                 // exactly this URL.
-                client.BaseAddress = new Uri("http://203.0.113.10:8080/registry-api/api/1/provinces.do");
+                client.BaseAddress = new Uri(URL + "provinces.do");
                 client.DefaultRequestHeaders.Accept.Add(new MediaTypeWithQualityHeaderValue("application/json"));
 
                 // List data response.
@@ -64,7 +64,7 @@ namespace HardwareAgent
             using (var client = new HttpClient())
             {
 
-                client.BaseAddress = new Uri("http://203.0.113.10:8080/registry-api/api/1/" + "depts/province/" + provinceId + ".do");
+                client.BaseAddress = new Uri(URL + "depts/province/" + provinceId + ".do");
                 client.DefaultRequestHeaders.Accept.Add(new MediaTypeWithQualityHeaderValue("application/json"));
 
                 // List data response.
@@ -97,7 +97,7 @@ namespace HardwareAgent
 	    /// lookup are not returned to the caller.
 	    /// </summary>
 	    public static async void insertloglinkage(string farmerPID, string officerPID, string userId) {
-            string url = "http://logs.example:8083/regislives-api/api/v1/log/linkage?";
+            string url = Properties.Settings.Default.LogApiUrl + "log/linkage?";
             // Each value is escaped so characters such as "&" or spaces cannot split the query;
             // null ids become empty values.
             string queryString = "userId=" + Uri.EscapeDataString(userId ?? string.Empty)

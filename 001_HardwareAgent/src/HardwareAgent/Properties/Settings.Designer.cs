@@ -12,5 +12,23 @@ namespace HardwareAgent.Properties {
                 return defaultInstance;
             }
         }
+        
+        [global::System.Configuration.ApplicationScopedSettingAttribute()]
+        [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
+        [global::System.Configuration.DefaultSettingValueAttribute("http://203.0.113.10:8080/registry-api/api/1/")]
+        public string RegistryApiUrl {
+            get {
+                return ((string)(this["RegistryApiUrl"]));
+            }
+        }
+        
+        [global::System.Configuration.ApplicationScopedSettingAttribute()]
+        [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
+        [global::System.Configuration.DefaultSettingValueAttribute("http://logs.example:8083/regislives-api/api/v1/")]
+        public string LogApiUrl {
+            get {
+                return ((string)(this["LogApiUrl"]));
+            }
+        }
     }
 }
