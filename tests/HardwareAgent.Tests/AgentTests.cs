@@ -1,7 +1,10 @@
 using System;
+using System.Collections;
 using System.IO;
 using System.Linq;
 using System.Net.Http;
+using System.Resources;
+using System.Xml.Linq;
 using HardwareAgent.IDCard.Inputs;
 using HardwareAgent.IDCard.Tools;
 using HardwareAgent.Util;
@@ -57,6 +60,15 @@ namespace HardwareAgent.Tests
             {
                 server.Stop();
             }
+        }
+
+        [Fact]
+        public void App_StartupUri_NamesAPageTheBuildHolds()
+        {
+            var app = XDocument.Load(Path.Combine(Path.GetDirectoryName(typeof(AgentTests).Assembly.Location), "../../../../../001_HardwareAgent/src/HardwareAgent/App.xaml"));
+            var page = app.Root.Attribute("StartupUri").Value.ToLowerInvariant().Replace(".xaml", ".baml");
+            using (var pages = new ResourceReader(typeof(JsonUtil).Assembly.GetManifestResourceStream("HardwareAgent.g.resources")))
+                Assert.Contains(page, pages.Cast<DictionaryEntry>().Select(e => (string)e.Key));
         }
 
         [Fact]
