@@ -132,6 +132,7 @@ Friend Class FrmSMC
 		' The close button becomes usable only after the reader has opened successfully.
 		cmdGetATR.Enabled = True
 		Frame1.Enabled = True
+		cmdCloseReader.Enabled = True
 	End Sub
 	
 	Private Sub cmdReqFP_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdReqFP.Click

@@ -7,7 +7,7 @@ Public Class Frmresult
 
     ''' <summary>
     ''' Unlike the other handlers, this one never clears TextBox_out, so each click adds its output
-    ''' below the earlier results.
+    ''' below the earlier results, starting on a new line.
     ''' </summary>
     Private Sub apap_lb_Click(sender As Object, e As EventArgs) Handles apap_lb.Click
         Dim apap As New PopService.APopDataOut
@@ -16,7 +16,7 @@ Public Class Frmresult
         ' IsError and ErrorMessage are printed like any other field, and no branch depends on
         ' them.
         apap = CallWebService.GetAPOPInfoByPID_x(pid_tb.Text)
-        TextBox_out.Text &= ""
+        TextBox_out.Text &= Environment.NewLine
         TextBox_out.Text &= "PID :" & apap.PID & Environment.NewLine
         TextBox_out.Text &= "FirstName :" & apap.FirstName & Environment.NewLine
         TextBox_out.Text &= "LastName :" & apap.LastName & Environment.NewLine

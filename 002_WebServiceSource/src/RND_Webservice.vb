@@ -152,7 +152,7 @@ Public Module RND_Webservice
         rc = GetCardInfo(CID, name_th, name_en, birth_day, addr, status)
 
         If rc <> 0 Then
-            error_text("GetCardInfo", rc, err_code)
+            error_text("GetCardInfo", rc, status)
             close_reader()
         Else
             m_cid_str_len = 16 '13

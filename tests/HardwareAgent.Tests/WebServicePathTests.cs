@@ -81,12 +81,23 @@ namespace HardwareAgent.Tests
         [Fact]
         public void InsertLogLinkage_RecordsItsFourValues()
         {
-            LogWebService.insertloglinkage("1101700203451", "3100600000001", "user 7");
+            LogWebService.insertloglinkage("1101700203451", "3100600000001", "user 7").Wait();
             var logged = RegistryApi.Logged.Last();
             Assert.Equal("user 7", logged["userId"]);
             Assert.Equal("1101700203451", logged["farmerPid"]);
             Assert.Equal("3100600000001", logged["officerPid"]);
             Assert.NotEmpty(logged["ipAddress"]);
+            // A log API that cannot be reached fails the returned task, not the agent.
+            var api = Properties.Settings.Default.LogApiUrl;
+            Properties.Settings.Default["LogApiUrl"] = "http://127.0.0.1:1/";
+            try
+            {
+                Assert.ThrowsAny<Exception>(() => LogWebService.insertloglinkage("1101700203451", "", "user 7").Wait());
+            }
+            finally
+            {
+                Properties.Settings.Default["LogApiUrl"] = api;
+            }
         }
 
         [Fact]
@@ -110,6 +121,11 @@ namespace HardwareAgent.Tests
             Assert.Contains("\"ErrorMessage\": \"No data for 1101700200000\"", unknown);
             Environment.SetEnvironmentVariable("SMARTCARD_FILE", "/nonexistent");
             Assert.Contains("\"message\": \"No readers found.\"", Get("pop-info-webservice?id_number=1101700200000"));
+            // Only the page origin of the settings may read the answer.
+            Properties.Settings.Default["AllowedOrigin"] = "http://pages.test";
+            using (var client = new HttpClient())
+                Assert.Equal("http://pages.test", client.GetAsync("http://localhost:18788/pop-info2?id_number=1").Result
+                    .Headers.GetValues("Access-Control-Allow-Origin").Single());
         }
     }
 }

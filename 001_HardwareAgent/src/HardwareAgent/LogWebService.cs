@@ -33,7 +33,7 @@ namespace HardwareAgent
                 client.DefaultRequestHeaders.Accept.Add(new MediaTypeWithQualityHeaderValue("application/json"));
 
                 // List data response.
-                HttpResponseMessage response = client.GetAsync(urlParameters).Result;  // Blocking call!
+                HttpResponseMessage response = await client.GetAsync(urlParameters);
                 
 
                 if (response.IsSuccessStatusCode)
@@ -68,7 +68,7 @@ namespace HardwareAgent
                 client.DefaultRequestHeaders.Accept.Add(new MediaTypeWithQualityHeaderValue("application/json"));
 
                 // List data response.
-                HttpResponseMessage response = client.GetAsync(urlParameters).Result;  // Blocking call!
+                HttpResponseMessage response = await client.GetAsync(urlParameters);
 
 
                 if (response.IsSuccessStatusCode)
@@ -93,10 +93,10 @@ namespace HardwareAgent
         }
 
 	    /// <summary>
-	    /// Being async void, the caller cannot await it, and exceptions from the request or address
-	    /// lookup are not returned to the caller.
+	    /// The returned task carries any exception from the request or the address lookup, so a
+	    /// caller that does not wait for it is not brought down by one.
 	    /// </summary>
-	    public static async void insertloglinkage(string farmerPID, string officerPID, string userId) {
+	    public static async Task insertloglinkage(string farmerPID, string officerPID, string userId) {
             string url = Properties.Settings.Default.LogApiUrl + "log/linkage?";
             // Each value is escaped so characters such as "&" or spaces cannot split the query;
             // null ids become empty values.

@@ -52,6 +52,7 @@ namespace HardwareAgent
                     System.Windows.MessageBox.Show("กรุณาเชือมต่ออินเตอร์เน็ต!");
                     loadingWindow.Close();
                     Application.Current.Shutdown();
+                    return;
                 }
 
             }
@@ -60,6 +61,7 @@ namespace HardwareAgent
                 System.Windows.MessageBox.Show("กรุณาเชือมต่ออินเตอร์เน็ต!");
                 loadingWindow.Close();
                 Application.Current.Shutdown();
+                return;
             }
 
             // Blocks the UI thread for two seconds while the splash stays up.
@@ -174,6 +176,12 @@ namespace HardwareAgent
                     LsvCardReader.ItemsSource = showSmartCardsReaders[_smartCardIdIndex];
                     readerName = SmartCardItems.SelectedValue.ToString();
                 }
+                else
+                {
+                    // The last reader was removed: the lists empty so that the removal shows.
+                    SmartCardItems.ItemsSource = null;
+                    LsvCardReader.ItemsSource = null;
+                }
             }
         );
         }
@@ -206,7 +214,8 @@ namespace HardwareAgent
             }
             catch (Exception)
             {
-
+                // The earlier province's departments do not stay listed.
+                CmbDepartments.ItemsSource = null;
             }
 
         }

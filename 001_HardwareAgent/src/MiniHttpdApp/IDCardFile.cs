@@ -25,7 +25,7 @@ namespace MiniHttpdApp
         {
             var card = new CDGIDCardReader().Read();
             request.Response.ResponseContent = new MemoryStream();
-            request.Response.SetHeader("Access-Control-Allow-Origin", "*");
+            request.Response.SetHeader("Access-Control-Allow-Origin", HardwareAgent.Properties.Settings.Default.AllowedOrigin);
             writer = new StreamWriter(request.Response.ResponseContent);
             writer.WriteLine(JsonUtil.EncodeNonAsciiCharacters(JsonConvert.SerializeObject(card, Formatting.Indented)));
             writer.Flush();

@@ -101,7 +101,7 @@ namespace MiniHttpdApp
             var id_number = request.Query["id_number"];
             var result = DoProcess(id_number);
             request.Response.ResponseContent = new MemoryStream();
-            request.Response.SetHeader("Access-Control-Allow-Origin", "*");
+            request.Response.SetHeader("Access-Control-Allow-Origin", HardwareAgent.Properties.Settings.Default.AllowedOrigin);
             writer = new StreamWriter(request.Response.ResponseContent);
              writer.WriteLine(JsonUtil.EncodeNonAsciiCharacters(JsonConvert.SerializeObject(result, Formatting.Indented)));
             

@@ -141,8 +141,8 @@ namespace MiniHttpdApp
 
                 //map ค่าข้อมูล Address เข้าสู่ Class AddressData
                 //mapping with class AddressData
-                CallWebService.send_5000_8(pid, "008");  //008
-                if (CallWebService.returnCode != 0)
+                Result = CallWebService.send_5000_8(pid, "008");  //008
+                if ((CallWebService.returnCode != 0) || Result)
                 {
                     OfficerNotFoung = CallWebService.officerrPID;
 
@@ -175,7 +175,12 @@ namespace MiniHttpdApp
             catch (Exception ex)
             {
                 Console.WriteLine("Error :" + ex.Message);
-                return null;
+                var returnresult1 = new
+                {
+                    isError = true,
+                    errorMessage = "Error :" + ex.Message
+                };
+                return returnresult1;
             }
         }
 
@@ -194,7 +199,7 @@ namespace MiniHttpdApp
 
             //3. set Response Content
             request.Response.ResponseContent = new MemoryStream();
-            request.Response.SetHeader("Access-Control-Allow-Origin", "*");
+            request.Response.SetHeader("Access-Control-Allow-Origin", HardwareAgent.Properties.Settings.Default.AllowedOrigin);
             writer = new StreamWriter(request.Response.ResponseContent);
             writer.WriteLine(JsonUtil.EncodeNonAsciiCharacters(JsonConvert.SerializeObject(result, Newtonsoft.Json.Formatting.Indented)));
             writer.Flush();

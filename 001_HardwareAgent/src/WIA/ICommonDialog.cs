@@ -10,9 +10,14 @@ namespace WIA
     public interface ICommonDialog
     {
         /// <summary>
-        /// Dispatch ID 1 selects the wizard method; the returned VARIANT is marshalled as object.
+        /// Holds the six methods before the wizard in the interface's vtable.
         /// </summary>
-        [DispId(1)]
+        void _VtblGap1_6();
+
+        /// <summary>
+        /// Dispatch ID 7 selects the wizard method; the returned VARIANT is marshalled as object.
+        /// </summary>
+        [DispId(7)]
         [return: MarshalAs(UnmanagedType.Struct)]
         object ShowAcquisitionWizard([In, MarshalAs(UnmanagedType.Interface)] Device Device);
     }

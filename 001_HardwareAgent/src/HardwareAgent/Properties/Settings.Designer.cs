@@ -30,5 +30,14 @@ namespace HardwareAgent.Properties {
                 return ((string)(this["LogApiUrl"]));
             }
         }
+        
+        [global::System.Configuration.ApplicationScopedSettingAttribute()]
+        [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
+        [global::System.Configuration.DefaultSettingValueAttribute("")]
+        public string AllowedOrigin {
+            get {
+                return ((string)(this["AllowedOrigin"]));
+            }
+        }
     }
 }

@@ -225,7 +225,7 @@ namespace HardwareAgent.IDCard.Inputs
             edob = TextToDateTime(strDob);
             sex = datas.Substring(225, 1).Trim();
             bp1no = datas.Substring(226, 20).Trim();
-            yo = bp1no = Cp874ToUtf8(datas.Substring(246, 100).Trim());
+            yo = Cp874ToUtf8(datas.Substring(246, 100).Trim());
             r_addr = datas.Substring(346, 100).Trim();
             emp_pid = datas.Substring(346, 13).Trim();
             String strDIssue = datas.Substring(359, 8).Trim();

@@ -121,6 +121,9 @@ namespace HardwareAgent.IDCard.Tools
 
             if (NIDData == "")
             {
+                mRDNIDWRAPPER.disconnectCard();
+                mRDNIDWRAPPER.deselectReader();
+
                 return new Models.IDCard()
                 {
                     Success = false,
