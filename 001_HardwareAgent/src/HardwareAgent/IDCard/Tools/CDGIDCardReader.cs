@@ -53,7 +53,7 @@ namespace HardwareAgent.IDCard.Tools
                 {
 
                     Success = false,
-                    ErrorCode = 2147483646,
+                    ErrorCode = int.MaxValue - 1,
                     ErrorMessage = "No reader found"
 
                 };
@@ -64,7 +64,7 @@ namespace HardwareAgent.IDCard.Tools
                 return new Models.IDCard()
                 {
                     Success = false,
-                    ErrorCode = 2147483646,
+                    ErrorCode = int.MaxValue - 1,
                     ErrorMessage = "No reader found"
                 };
             }
@@ -88,7 +88,7 @@ namespace HardwareAgent.IDCard.Tools
                 return new Models.IDCard()
                 {
                     Success = false,
-                    ErrorCode = 2147483646,
+                    ErrorCode = int.MaxValue - 1,
                     ErrorMessage = "No card found"
                 };
             }
@@ -107,7 +107,7 @@ namespace HardwareAgent.IDCard.Tools
                 return new Models.IDCard()
                 {
                     Success = false,
-                    ErrorCode = 2147483646,
+                    ErrorCode = int.MaxValue - 1,
                     ErrorMessage = "Card data cannot be read."
                 };
             }
