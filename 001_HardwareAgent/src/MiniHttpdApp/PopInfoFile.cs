@@ -26,14 +26,14 @@ namespace MiniHttpdApp
             }
             else
             {
-                WebServiceSource.PopService.PopDataOut _temp = WebServiceSource.CallWebService.GetPOPInfoByPID_x(pid);
-                if(_temp == null || _temp.IsError == true)
+                WebServiceSource.PopService.PopDataOut popData = WebServiceSource.CallWebService.GetPOPInfoByPID_x(pid);
+                if(popData == null || popData.IsError == true)
                 {
                     return DoLongProcess(pid);
                 }
                 else
                 {
-                    return _temp;
+                    return popData;
                 }
                     
             }
@@ -91,8 +91,7 @@ namespace MiniHttpdApp
             {
                 return new { IsError = true, message = "Webservice authorization failed." };
             }
-            WebServiceSource.PopService.PopDataOut _temp = WebServiceSource.CallWebService.GetPOPInfoByPID_x(pid);
-            return _temp;
+            return WebServiceSource.CallWebService.GetPOPInfoByPID_x(pid);
         }
 
         public void OnFileRequested(HttpRequest request, IDirectory directory)
