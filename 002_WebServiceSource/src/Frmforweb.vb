@@ -25,7 +25,7 @@ Friend Class Frmforweb
         cmdGetATR.Enabled = True
     End Sub
 	
-	Private Sub FrmSMC_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+	Private Sub Frmforweb_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 	End Sub
 	
 	Private Sub cmdGetATR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdGetATR.Click
